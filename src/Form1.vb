@@ -506,5 +506,7 @@ Public Class Form1
     Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim objj As New AddNewWebsite
         objj.ShowDialog()
+        ListBox1.Items.Clear()
+        Form1_Load(sender, e)
     End Sub
 End Class

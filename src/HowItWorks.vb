@@ -1,0 +1,2 @@
+Public Class HowItWorks
+End Class
