@@ -403,7 +403,7 @@ Public Class Form1
     End Sub
 
     Public Function what_is_Art_text(ByVal name As String, ByVal id As String) As String
-        If name Is Nothing Or name.Trim = "" Then
+        If name Is Nothing OrElse name.Trim = "" Then
             name = id.ToLower
         Else
             name = name.ToLower
@@ -417,7 +417,7 @@ Public Class Form1
         End If
     End Function
     Public Function what_is_the_area(ByVal name As String, ByVal id As String) As String
-        If name Is Nothing Or name.Trim = "" Then
+        If name Is Nothing OrElse name.Trim = "" Then
             name = id.ToLower
         Else
             name = name.ToLower
