@@ -11,7 +11,7 @@ Namespace Global.System.Data.OleDb
             Set(ByVal value As String)
                 Dim builder As New Common.DbConnectionStringBuilder With {.ConnectionString = value}
                 Dim folder As String = If(AppDomain.CurrentDomain.GetData("DataDirectory"), AppDomain.CurrentDomain.BaseDirectory)
-                Dim file As String = builder("Data Source").ToString.Replace("|DataDirectory|", folder.TrimEnd(IO.Path.DirectorySeparatorChar) & "\")
+                Dim file As String = builder("Data Source").ToString.Replace("|DataDirectory|", folder.TrimEnd(IO.Path.DirectorySeparatorChar))
                 Inner.ConnectionString = "Data Source=" & file.Replace("\"c, IO.Path.DirectorySeparatorChar) & ";FailIfMissing=True"
             End Set
         End Property
