@@ -22,12 +22,13 @@ Public Class Form1Tests
         Form.Close()
     End Sub
 
-    'Pumps the window's messages until the page has been loaded and Form1 has filled it.
+    'Pumps the window's messages until the page has been loaded and Form1 has filled it
+    '(Mono's WebBrowser gives no Document between Navigate, GoBack or GoForward and DocumentCompleted).
     Private Sub Await()
         Dim until As Date = Now.AddSeconds(10)
         Do
             Application.DoEvents()
-        Loop Until Form.WebBrowser1.ReadyState = WebBrowserReadyState.Complete AndAlso Form.WebBrowser1.Document IsNot Nothing OrElse Now > until
+        Loop Until Form.WebBrowser1.Document IsNot Nothing OrElse Now > until
     End Sub
 
     'The values of the page's fields: inputs, textareas, then the selected state of each option.
