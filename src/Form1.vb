@@ -281,9 +281,9 @@ Public Class Form1
 
     End Sub
 
-    Public Function what_is_the_control(ByVal id As String, ByVal name As String) As String
-        If name Is Nothing Then
-            name = id
+    Public Function what_is_the_control(ByVal name As String, ByVal id As String) As String
+        If name Is Nothing OrElse name.Trim = "" Then
+            name = id & ""
         End If
         Try
             name = name.ToLower
@@ -404,7 +404,7 @@ Public Class Form1
 
     Public Function what_is_Art_text(ByVal name As String, ByVal id As String) As String
         If name Is Nothing OrElse name.Trim = "" Then
-            name = id.ToLower
+            name = (id & "").ToLower
         Else
             name = name.ToLower
         End If
@@ -418,7 +418,7 @@ Public Class Form1
     End Function
     Public Function what_is_the_area(ByVal name As String, ByVal id As String) As String
         If name Is Nothing OrElse name.Trim = "" Then
-            name = id.ToLower
+            name = (id & "").ToLower
         Else
             name = name.ToLower
         End If

@@ -7,8 +7,8 @@ Public Class Form1Tests
 
     Private ReadOnly Form As Form1
     Private ReadOnly Page As String = New Uri(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "page.html")).AbsoluteUri
-    Private Const Filled As String = "Ten Ways to Write Better Articles|articles, writing, traffic|John|Smith|john@example.com|Example Ltd|Springfield|12 Main Street|Illinois|62701|jsmith|secret|J. Smith|John Smith|http://www.example.com|Send|" &
-        "Writing good articles takes practice. Start with a clear title, keep each paragraph short and tell the reader something useful.|Ten practical tips for writing articles that people read.|John Smith writes about small business. Visit http://www.example.com for more.||true||selected"
+    Private Const Filled As String = "Ten Ways to Write Better Articles||articles, writing, traffic|John|Smith|john@example.com|Example Ltd|Springfield|12 Main Street|Illinois|62701|jsmith|secret|J. Smith|John Smith|http://www.example.com|Send|" &
+        "Writing good articles takes practice. Start with a clear title, keep each paragraph short and tell the reader something useful.||Ten practical tips for writing articles that people read.|John Smith writes about small business. Visit http://www.example.com for more.||true||selected"
 
     Public Sub New()
         Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString)
@@ -135,9 +135,9 @@ Public Class Form1Tests
         Await()
         Dim inputs As HtmlElementCollection = Form.WebBrowser1.Document.GetElementsByTagName("input")
         inputs(0).SetAttribute("value", "changed")
-        inputs(2).SetAttribute("value", "changed")
+        inputs(3).SetAttribute("value", "changed")
         Form.Button6.PerformClick()
-        Assert.Equal({"changed", "John"}, {inputs(0).GetAttribute("value"), inputs(2).GetAttribute("value")})
+        Assert.Equal({"changed", "John"}, {inputs(0).GetAttribute("value"), inputs(3).GetAttribute("value")})
         Form.Button7.PerformClick()
         Assert.Equal(Filled, Fields())
     End Sub
@@ -147,21 +147,21 @@ Public Class Form1Tests
     <InlineData("e-mail", Nothing, "EMAIL"), InlineData("organisation", Nothing, "COMP"), InlineData("country", Nothing, "COUNTRY"), InlineData("address1", Nothing, "ADDRESS")>
     <InlineData("city", Nothing, "CITY"), InlineData("location", Nothing, "STATE"), InlineData("zip", Nothing, "ZIP"), InlineData("user", Nothing, "USER")>
     <InlineData("pass", Nothing, "PASS"), InlineData("penname", Nothing, "PEN"), InlineData("authorname", Nothing, "AUT"), InlineData("phone", Nothing, "NONE")>
-    <InlineData("email", "f3", "NONE"), InlineData("f3", "Email", "EMAIL")>
+    <InlineData("email", "f3", "EMAIL"), InlineData("", "Email", "EMAIL"), InlineData(Nothing, Nothing, "NONE")>
     Public Sub WhatIsTheControl(ByVal name As String, ByVal id As String, ByVal expected As String)
         Assert.Equal(expected, Form.what_is_the_control(name, id))
     End Sub
 
     <Theory>
     <InlineData("ArticleName", "x", "TIT"), InlineData("title", Nothing, "TIT"), InlineData("keywords", Nothing, "KEY"), InlineData("name", Nothing, "NON")>
-    <InlineData(Nothing, "Title", "TIT"), InlineData(" ", "key", "KEY")>
+    <InlineData(Nothing, "Title", "TIT"), InlineData(" ", "key", "KEY"), InlineData("", Nothing, "NON")>
     Public Sub WhatIsArtText(ByVal name As String, ByVal id As String, ByVal expected As String)
         Assert.Equal(expected, Form.what_is_Art_text(name, id))
     End Sub
 
     <Theory>
     <InlineData("content", Nothing, "BODY"), InlineData("story", Nothing, "BODY"), InlineData("description", Nothing, "SUMM"), InlineData("signature", Nothing, "BIO")>
-    <InlineData("storytext", Nothing, "BIO"), InlineData("notes", Nothing, "NON"), InlineData(Nothing, "Summary", "SUMM")>
+    <InlineData("storytext", Nothing, "BIO"), InlineData("notes", Nothing, "NON"), InlineData(Nothing, "Summary", "SUMM"), InlineData("", Nothing, "NON")>
     Public Sub WhatIsTheArea(ByVal name As String, ByVal id As String, ByVal expected As String)
         Assert.Equal(expected, Form.what_is_the_area(name, id))
     End Sub
