@@ -143,11 +143,11 @@ Public Class Form1
 
     Public Sub FillCat()
 
-        Dim _element As DataTable
-        _element = getMyData()
+        Dim MyData As DataTable
+        MyData = getMyData()
 
         Dim _cat As String
-        _cat = _element.Rows(0)("Category")
+        _cat = MyData.Rows(0)("Category")
 
         Dim lstSele As HtmlElementCollection
         lstSele = WebBrowser1.Document.GetElementsByTagName("select")
@@ -171,11 +171,11 @@ Public Class Form1
                 Dim lstHtml As HtmlElementCollection
 
                 lstHtml = _select.Children
-                Dim _element1 As HtmlElement
-                For Each _element1 In lstHtml
-                    If Not _element1.InnerText Is Nothing Then
-                        If _element1.InnerText.ToLower.Contains(_cat.ToLower) Then
-                            _element1.SetAttribute("selected", "selected")
+                Dim _option As HtmlElement
+                For Each _option In lstHtml
+                    If Not _option.InnerText Is Nothing Then
+                        If _option.InnerText.ToLower.Contains(_cat.ToLower) Then
+                            _option.SetAttribute("selected", "selected")
                         End If
                     End If
                 Next
