@@ -16,8 +16,8 @@ Public Class Form1
             '
             Dim OleDbDataAdapter1 As New System.Data.OleDb.OleDbDataAdapter
             OleDbDataAdapter1.SelectCommand = objCmdSelect
-            Dim DataSet1 As New System.Data.DataTable
-            OleDbDataAdapter1.Fill(DataSet1)
+            Dim ARTData As New System.Data.DataTable
+            OleDbDataAdapter1.Fill(ARTData)
             Dim lstHtmlE As HtmlElementCollection
             Dim lstHtmlEInput As HtmlElementCollection
             lstHtmlE = WebBrowser1.Document.GetElementsByTagName("textarea")
@@ -25,13 +25,13 @@ Public Class Form1
                 Dim _target As String
                 _target = what_is_the_area(lstHtmlE(i).Name, lstHtmlE(i).Id)
                 If _target = "BODY" Then
-                    lstHtmlE(i).InnerText = DataSet1.Rows(0)("Body")
+                    lstHtmlE(i).InnerText = ARTData.Rows(0)("Body")
 
                 ElseIf _target = "BIO" Then
-                    lstHtmlE(i).InnerText = DataSet1.Rows(0)("Bio")
+                    lstHtmlE(i).InnerText = ARTData.Rows(0)("Bio")
 
                 ElseIf _target = "SUMM" Then
-                    lstHtmlE(i).InnerText = DataSet1.Rows(0)("Summery")
+                    lstHtmlE(i).InnerText = ARTData.Rows(0)("Summery")
 
                 End If
             Next
@@ -42,9 +42,9 @@ Public Class Form1
                     Dim _target As String
                     _target = what_is_Art_text(lstHtmlEInput(i).Name, lstHtmlEInput(i).Id)
                     If _target = "TIT" Then
-                        lstHtmlEInput(i).InnerText = DataSet1.Rows(0)("Title")
+                        lstHtmlEInput(i).InnerText = ARTData.Rows(0)("Title")
                     ElseIf _target = "KEY" Then
-                        lstHtmlEInput(i).InnerText = DataSet1.Rows(0)("Keywords")
+                        lstHtmlEInput(i).InnerText = ARTData.Rows(0)("Keywords")
                     End If
                 End If
 
@@ -206,20 +206,20 @@ Public Class Form1
 
             Dim objAdapter1 As New System.Data.OleDb.OleDbDataAdapter
             objAdapter1.SelectCommand = objCmdSelect
-            Dim objDataset1 As New DataTable
+            Dim objUrls As New DataTable
 
             If Not objConn.State = ConnectionState.Closed Then
                 objConn.Close()
             End If
             objConn.Open()
-            objAdapter1.Fill(objDataset1)
+            objAdapter1.Fill(objUrls)
 
             objConn.Close()
 
             Me.WindowState = FormWindowState.Maximized
 
-            For i As Integer = 0 To objDataset1.Rows.Count - 1
-                Me.ListBox1.Items.Add("( " & i + 1 & " ) " & objDataset1.Rows(i)("url"))
+            For i As Integer = 0 To objUrls.Rows.Count - 1
+                Me.ListBox1.Items.Add("( " & i + 1 & " ) " & objUrls.Rows(i)("url"))
 
             Next
 
@@ -345,9 +345,9 @@ Public Class Form1
         '
         Dim OleDbDataAdapter1 As New System.Data.OleDb.OleDbDataAdapter
         OleDbDataAdapter1.SelectCommand = objCmdSelect
-        Dim DataSet1 As New System.Data.DataTable
-        OleDbDataAdapter1.Fill(DataSet1)
-        Return DataSet1
+        Dim MyData As New System.Data.DataTable
+        OleDbDataAdapter1.Fill(MyData)
+        Return MyData
 
     End Function
 
