@@ -504,8 +504,8 @@ Public Class Form1
     End Sub
 
     Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim objj As New AddNewWebsite
-        objj.ShowDialog()
+        Dim Edit1 As New AddNewWebsite
+        Edit1.ShowDialog()
         ListBox1.Items.Clear()
         Form1_Load(sender, e)
     End Sub
